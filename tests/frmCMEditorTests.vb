@@ -89,6 +89,11 @@ Public Class frmCMEditorTests
         Return Answering(AddressOf Find(Of Button)(name).PerformClick, buttons)
     End Function
 
+    Private Sub AssertAllDefaults()
+        Assert.Equal(Enumerable.Repeat({"0", "0", "0.25", "1"}, 26).SelectMany(Function(x) x), IO.File.ReadAllLines(Folder & "/CMdata.txt"))
+        Assert.Equal(Enumerable.Repeat("0 - 0 - 0.25 - 1", 26), Rows())
+    End Sub
+
     Private Sub SetFields(chaff As Decimal, flare As Decimal, intv As Decimal, cycle As Decimal)
         Find(Of NumericUpDown)("numChaff").Value = chaff
         Find(Of NumericUpDown)("numFlare").Value = flare
@@ -101,8 +106,7 @@ Public Class frmCMEditorTests
         Assert.Equal(1, Open())
         Assert.False(Find(Of Button)("btnGuardar").Enabled)
         Assert.False(Find(Of Button)("btnBorrar").Enabled)
-        Assert.Equal(Enumerable.Repeat({"0", "0", "0.25", "1"}, 26).SelectMany(Function(x) x), IO.File.ReadAllLines(Folder & "/CMdata.txt"))
-        Assert.Equal(Enumerable.Repeat("0 - 0 - 0.25 - 1", 26), Rows())
+        AssertAllDefaults()
         Assert.Equal("A: 0 - 0 - 0.25 - 1", Shown())
     End Sub
 
@@ -159,8 +163,7 @@ Public Class frmCMEditorTests
 
         Assert.Equal(2, Click("btnFolder", "OK", "OK"))
         Assert.Equal({Game}, IO.File.ReadAllLines(Folder & "/config.txt"))
-        Assert.Equal(Enumerable.Repeat({"0", "0", "0.25", "1"}, 26).SelectMany(Function(x) x), IO.File.ReadAllLines(Folder & "/CMdata.txt"))
-        Assert.Equal(Enumerable.Repeat("0 - 0 - 0.25 - 1", 26), Rows())
+        AssertAllDefaults()
         Assert.True(Find(Of Button)("btnGuardar").Enabled)
         Assert.True(Find(Of Button)("btnBorrar").Enabled)
     End Sub
