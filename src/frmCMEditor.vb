@@ -38,7 +38,7 @@ Public Class frmCMEditor
         RutaArchivoconfig = System.Windows.Forms.Application.StartupPath
         If System.IO.File.Exists(RutaArchivoconfig & "\config.txt") Then
             Dim ArchivoConfig As IO.StreamReader
-            Dim F1 As New IO.FileStream("config.txt", IO.FileMode.Open, IO.FileAccess.Read)
+            Dim F1 As New IO.FileStream(RutaArchivoconfig & "\config.txt", IO.FileMode.Open, IO.FileAccess.Read)
             ArchivoConfig = New IO.StreamReader(F1)
             ArchivoConfig.BaseStream.Seek(0, IO.SeekOrigin.Begin)
             While ArchivoConfig.Peek() > -1
@@ -69,7 +69,7 @@ Public Class frmCMEditor
         RutaArchivotxt = System.Windows.Forms.Application.StartupPath
         If System.IO.File.Exists(RutaArchivotxt & "\CMdata.txt") Then
             Dim ArchivoCM As IO.StreamReader
-            Dim F1 As New IO.FileStream("CMdata.txt", IO.FileMode.Open, IO.FileAccess.Read)
+            Dim F1 As New IO.FileStream(RutaArchivotxt & "\CMdata.txt", IO.FileMode.Open, IO.FileAccess.Read)
             ArchivoCM = New IO.StreamReader(F1)
             ArchivoCM.BaseStream.Seek(0, IO.SeekOrigin.Begin)
             i = 0
@@ -95,7 +95,7 @@ Public Class frmCMEditor
     ''' </summary>
     Public Sub CrearArchivoCMTxtInicio()
         Dim ArchivoCM As IO.StreamWriter
-        Dim F1 As New IO.FileStream("CMdata.txt", IO.FileMode.Create, IO.FileAccess.Write)
+        Dim F1 As New IO.FileStream(RutaArchivotxt & "\CMdata.txt", IO.FileMode.Create, IO.FileAccess.Write)
         ArchivoCM = New IO.StreamWriter(F1)
         ArchivoCM.BaseStream.Seek(0, IO.SeekOrigin.End)
         For i = 0 To 25
@@ -147,7 +147,7 @@ Public Class frmCMEditor
 
     Public Sub CrearArchivoCONFIGTxt()
         Dim ArchivoConfig As IO.StreamWriter
-        Dim F1 As New IO.FileStream("config.txt", IO.FileMode.Create, IO.FileAccess.Write)
+        Dim F1 As New IO.FileStream(RutaArchivoconfig & "\config.txt", IO.FileMode.Create, IO.FileAccess.Write)
         ArchivoConfig = New IO.StreamWriter(F1)
         ArchivoConfig.BaseStream.Seek(0, IO.SeekOrigin.End)
         ArchivoConfig.WriteLine(RutaMainFolder)
@@ -159,7 +159,7 @@ Public Class frmCMEditor
 
     Public Sub CrearArchivoCMTxt()
         Dim ArchivoCM As IO.StreamWriter
-        Dim F1 As New IO.FileStream("CMdata.txt", IO.FileMode.Create, IO.FileAccess.Write)
+        Dim F1 As New IO.FileStream(RutaArchivotxt & "\CMdata.txt", IO.FileMode.Create, IO.FileAccess.Write)
         ArchivoCM = New IO.StreamWriter(F1)
         ArchivoCM.BaseStream.Seek(0, IO.SeekOrigin.End)
         For i = 0 To 25
@@ -260,6 +260,10 @@ Public Class frmCMEditor
             .Description = "Select the Main Folder of the Game"
 
             If .ShowDialog() = DialogResult.OK Then
+                If Not IO.Directory.Exists(.SelectedPath & "\Mods\aircrafts\A-10C\Cockpit\Scripts\AN_ALE40V\device") Then
+                    MsgBox("The selected folder is not the Main Folder of the game")
+                    Exit Sub
+                End If
                 RutaMainFolder = .SelectedPath
                 btnGuardar.Enabled = True
                 btnBorrar.Enabled = True

@@ -2,7 +2,7 @@
 
 ''' <summary>
 ''' Each job of the editor, run through frmCMEditor as the program shows it, with config.txt and
-''' CMdata.txt next to the program and a temporary game folder laid out as the stand-in in stubs/.
+''' CMdata.txt next to the program, started from a temporary game folder laid out as the stand-in in stubs/.
 ''' </summary>
 Public Class frmCMEditorTests
     Implements IDisposable
@@ -13,10 +13,10 @@ Public Class frmCMEditorTests
     Dim Editor As frmCMEditor
 
     Public Sub New()
-        Environment.CurrentDirectory = Folder
         IO.File.Delete(Folder & "/config.txt")
         IO.File.Delete(Folder & "/CMdata.txt")
         IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(Lua))
+        Environment.CurrentDirectory = Game
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
@@ -157,6 +157,9 @@ Public Class frmCMEditorTests
         IO.File.Delete(Folder & "/config.txt")
         Assert.Equal(1, Open())
         Assert.Equal(1, Click("btnFolder", "Cancel"))
+        IO.Directory.Delete(Game & "/Mods", True)
+        Assert.Equal(2, Click("btnFolder", "OK", "OK"))
+        IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(Lua))
         Assert.False(IO.File.Exists(Folder & "/config.txt"))
         Assert.Equal(Stored(25), Rows()(25))
         Assert.False(Find(Of Button)("btnGuardar").Enabled)
