@@ -175,10 +175,9 @@ Public Class frmCMEditor
 
     Public Sub CrearArchivoCMLua()
 
-        Dim OverwriteExists As Boolean = False
         ' Append is False, so the whole params script is regenerated, including the capacity and
         ' damage sections below.
-        Dim ArchivoLua As New System.IO.StreamWriter(RutaArchivolua, OverwriteExists, System.Text.Encoding.Default)
+        Dim ArchivoLua As New System.IO.StreamWriter(RutaArchivolua, False, System.Text.Encoding.Default)
         ArchivoLua.BaseStream.Seek(0, IO.SeekOrigin.End)
         ArchivoLua.WriteLine("local gettext = require(""i_18n"")")
         ArchivoLua.WriteLine("_ = gettext.translate" & vbNewLine & vbNewLine)
