@@ -238,7 +238,7 @@ Public Class frmCMEditor
         ' k stays within 0..25 so that ABC(k) and CMValues(k, ...) stay in bounds.
         If k = 25 Then Exit Sub
         k += 1
-        lblProgram.Text = ABC(k).ToString
+        lblProgram.Text = ABC(k)
         CargarProgramaCM()
 
     End Sub
@@ -246,7 +246,7 @@ Public Class frmCMEditor
     Private Sub btnBack_Click(sender As Object, e As System.EventArgs) Handles btnBack.Click
         If k = 0 Then Exit Sub
         k -= 1
-        lblProgram.Text = ABC(k).ToString
+        lblProgram.Text = ABC(k)
         CargarProgramaCM()
 
     End Sub
@@ -281,7 +281,7 @@ Public Class frmCMEditor
         lstProgramList1.SelectedIndex = -1
         ' Row 0 of the second list is program N, index 13.
         k = lstProgramList2.SelectedIndex + 13
-        lblProgram.Text = ABC(k).ToString
+        lblProgram.Text = ABC(k)
         CargarProgramaCM()
     End Sub
 
@@ -292,7 +292,7 @@ Public Class frmCMEditor
         ' Only one list shows a selection at a time.
         lstProgramList2.SelectedIndex = -1
         k = lstProgramList1.SelectedIndex
-        lblProgram.Text = ABC(k).ToString
+        lblProgram.Text = ABC(k)
         CargarProgramaCM()
     End Sub
 End Class
