@@ -184,13 +184,13 @@ Public Class frmCMEditor
         ArchivoLua.WriteLine("programs = {}" & vbNewLine & vbNewLine)
         For i = 0 To 25
             ArchivoLua.WriteLine("programs['" & ABC(i) & "'] = {}")
-            ArchivoLua.WriteLine("programs['" & ABC(i) & "'][""chaff""] = " & CMValues(i, 0) & "")
-            ArchivoLua.WriteLine("programs['" & ABC(i) & "'][""flare""] = " & CMValues(i, 1) & "")
+            ArchivoLua.WriteLine("programs['" & ABC(i) & "'][""chaff""] = " & CMValues(i, 0))
+            ArchivoLua.WriteLine("programs['" & ABC(i) & "'][""flare""] = " & CMValues(i, 1))
             ' Lua needs a dot as the decimal point. In a comma culture, 0.25 would print as
             ' "0,25", which Lua reads as two values. Chaff, flare and cycle are whole numbers, so
             ' they print no separator.
-            ArchivoLua.WriteLine("programs['" & ABC(i) & "'][""intv""] = " & CMValues(i, 2).ToString.Replace(",", ".") & "")
-            ArchivoLua.WriteLine("programs['" & ABC(i) & "'][""cycle""] = " & CMValues(i, 3) & "")
+            ArchivoLua.WriteLine("programs['" & ABC(i) & "'][""intv""] = " & CMValues(i, 2).ToString.Replace(",", "."))
+            ArchivoLua.WriteLine("programs['" & ABC(i) & "'][""cycle""] = " & CMValues(i, 3))
             ArchivoLua.WriteLine(vbNewLine)
         Next
         ArchivoLua.WriteLine(vbNewLine & "ContainerChaffCapacity = 120")
@@ -219,7 +219,6 @@ Public Class frmCMEditor
     Public Sub MostrarListadoProgramas()
         lstProgramList1.Items.Clear()
         lstProgramList2.Items.Clear()
-        i = 0
         For i = 0 To 12
             lstProgramList1.Items.Add(CMValues(i, 0).ToString & " - " & CMValues(i, 1).ToString & " - " & CMValues(i, 2).ToString & " - " & CMValues(i, 3).ToString)
         Next
