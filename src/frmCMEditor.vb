@@ -52,7 +52,7 @@ Public Class frmCMEditor
                 btnBorrar.Enabled = False
             Else
                 RutaArchivolua = RutaMainFolder & "\Mods\aircrafts\A-10C\Cockpit\Scripts\AN_ALE40V\device\AN_ALE40V_params.lua"
-                ToolTip1.SetToolTip(btnFolder, RutaMainFolder & "\Mods\aircrafts\A-10C\Cockpit\Scripts\AN_ALE40V\device\AN_ALE40V_params.lua")
+                ToolTip1.SetToolTip(btnFolder, RutaArchivolua)
                 btnGuardar.Enabled = True
                 btnBorrar.Enabled = True
             End If
