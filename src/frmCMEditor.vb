@@ -1,5 +1,5 @@
 ''' <summary>
-''' Editor for the 26 lettered dispenser programs. Values live in CMData.txt next to the app and are
+''' Editor for the 26 lettered dispenser programs. Values live in CMdata.txt next to the app and are
 ''' written out to the game's AN_ALE40V_params.lua.
 ''' </summary>
 Public Class frmCMEditor
